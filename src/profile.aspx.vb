@@ -69,7 +69,8 @@ Partial Public Class CydeTec_User_Profile
                     Dim bolSuccess As Boolean = clsUser.ChangePassword(ChangePassword1.CurrentPassword, ChangePassword1.NewPassword)
                     If bolSuccess Then
                         ChangePassword1.SuccessTemplate.InstantiateIn(ChangePassword1)
-                        ChangePassword1.ChangePasswordTemplateContainer.Visible = False
+                        ' Mono's ChangePassword shows its form again when it pre-renders: hide the form after that
+                        AddHandler ChangePassword1.PreRender, Sub() ChangePassword1.ChangePasswordTemplateContainer.Visible = False
                         SendingMail()
                     Else
                         Dim lblReturn As Label = ChangePassword1.ChangePasswordTemplateContainer.FindControl("FailureText")
