@@ -1,5 +1,3 @@
-Imports System.IO
-
 ' Stand-in for the SQL Server membership database, which cannot be had here: the users of
 ' stubs/users.txt (a header line, then a tab-separated line a user), held in memory, so that
 ' every start of the site begins from that file.
