@@ -47,7 +47,7 @@ Partial Public Class CydeTec_User_Profile
                 Dim lblReturn As Label = Panel2.FindControl("lblQuestionReturn")
                 If Membership.ValidateUser(User.Identity.Name, txtPass1.Text.Trim) Then
                     Try
-                        Call clsUser.ChangePasswordQuestionAndAnswer(txtPass1.Text.Trim, ddlQuesion.SelectedValue.ToString, txtAnswer.Text.Trim)
+                        If Not clsUser.ChangePasswordQuestionAndAnswer(txtPass1.Text.Trim, ddlQuesion.SelectedValue.ToString, txtAnswer.Text.Trim) Then Throw New MembershipPasswordException()
                         lblReturn.CssClass = "normalText"
                         lblReturn.Visible = True
                         lblReturn.Text = "Update Successful!"
@@ -66,12 +66,21 @@ Partial Public Class CydeTec_User_Profile
             Case "UpdatePassword"
                 With Me
                     Dim clsUser As MembershipUser = Membership.GetUser(Profile.UserName)
-                    Dim bolSuccess As Boolean = clsUser.ChangePassword(ChangePassword1.CurrentPassword, ChangePassword1.NewPassword)
+                    Dim bolSuccess As Boolean = False
+                    Try
+                        bolSuccess = clsUser.ChangePassword(ChangePassword1.CurrentPassword, ChangePassword1.NewPassword)
+                    Catch ex As ArgumentException
+                        ' the new password breaks the provider's rules
+                    End Try
                     If bolSuccess Then
                         ChangePassword1.SuccessTemplate.InstantiateIn(ChangePassword1)
                         ' Mono's ChangePassword shows its form again when it pre-renders: hide the form after that
                         AddHandler ChangePassword1.PreRender, Sub() ChangePassword1.ChangePasswordTemplateContainer.Visible = False
-                        SendingMail()
+                        Try
+                            SendingMail()
+                        Catch ex As SmtpException
+                            ' the password is changed all the same
+                        End Try
                     Else
                         Dim lblReturn As Label = ChangePassword1.ChangePasswordTemplateContainer.FindControl("FailureText")
                         lblReturn.Visible = True
@@ -106,14 +115,16 @@ Partial Public Class CydeTec_User_Profile
         md.IsBodyHtml = True
         clsListDictionary = New System.Collections.Specialized.ListDictionary
         clsListDictionary.Add("<% UserName %>", Profile.UserName)
-        clsListDictionary.Add("<% password %>", ChangePassword1.NewPassword)
         Dim st As MailMessage = md.CreateMailMessage(strResults, clsListDictionary, ctrPay)
         view = AlternateView.CreateAlternateViewFromString(st.Body, Nothing, "text/html")
         mm.AlternateViews.Add(view)
-        client.Send(mm)
-
-        client = Nothing
-        mm = Nothing
+        Try
+            client.Send(mm)
+        Finally
+            client.Dispose()
+            mm.Dispose()
+            st.Dispose()
+        End Try
     End Sub
 
 

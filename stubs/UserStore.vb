@@ -38,6 +38,7 @@ Public Class FileMembershipProvider
     Public Overrides Function ChangePassword(username As String, oldPassword As String, newPassword As String) As Boolean
         Dim user As String() = Validated(username, oldPassword)
         If user Is Nothing Then Return False
+        If newPassword.Length < MinRequiredPasswordLength Then Throw New ArgumentException("The new password is too short.", "newPassword")
         user(1) = newPassword
         Return True
     End Function
@@ -83,9 +84,10 @@ Public Class FileMembershipProvider
         End Get
     End Property
 
+    ' SqlMembershipProvider's default.
     Public Overrides ReadOnly Property MinRequiredPasswordLength As Integer
         Get
-            Throw New NotSupportedException()
+            Return 7
         End Get
     End Property
 

@@ -47,16 +47,19 @@ Public Class ProfilePageTests
         Assert.DoesNotContain("$CurrentPassword", mary.Page)
         Dim mail As String = File.ReadAllText(Environment.GetEnvironmentVariable("MAIL_LOG"))
         Assert.Matches("From: ""CydeTec Fulfillment Center"" <fulfillment@example.com>\s+To: ""Mary Jones"" <mary@example.com>\s+" &
-                       "Subject: CydeTec Fulfillment Center - Password Information[\s\S]+account mary@example.com has been changed[\s\S]+password is: Fresh#2025", mail)
+                       "Subject: CydeTec Fulfillment Center - Password Information[\s\S]+account mary@example.com has been changed", mail)
+        Assert.DoesNotContain("Fresh#2025", mail)
         Assert.Equal("/profile.aspx", New Browser().SignIn("mary@example.com", "Fresh#2025"))
         Assert.Equal("/CydeTec/default.aspx", New Browser().SignIn("mary@example.com", "Mary#2024"))
     End Sub
 
     <Fact>
-    Public Sub PasswordChangeWithWrongCurrentPasswordIsRefused()
+    Public Sub PasswordChangeWithWrongCurrentOrShortNewPasswordIsRefused()
         Dim jane As New Browser()
         jane.SignIn("jane@example.com", "Jane#2024")
         jane.ChangePassword("Wrong#2024", "Fresh#2025")
+        Assert.Contains("class=""errorText"">Please recheck your information and try again.<", jane.Page)
+        jane.ChangePassword("Jane#2024", "Jane#1")
         Assert.Contains("class=""errorText"">Please recheck your information and try again.<", jane.Page)
     End Sub
 
