@@ -64,30 +64,28 @@ Partial Public Class CydeTec_User_Profile
 
                 End If
             Case "UpdatePassword"
-                With Me
-                    Dim clsUser As MembershipUser = Membership.GetUser(Profile.UserName)
-                    Dim bolSuccess As Boolean = False
+                Dim clsUser As MembershipUser = Membership.GetUser(Profile.UserName)
+                Dim bolSuccess As Boolean = False
+                Try
+                    bolSuccess = clsUser.ChangePassword(ChangePassword1.CurrentPassword, ChangePassword1.NewPassword)
+                Catch ex As ArgumentException
+                    ' the new password breaks the provider's rules
+                End Try
+                If bolSuccess Then
+                    ChangePassword1.SuccessTemplate.InstantiateIn(ChangePassword1)
+                    ' Mono's ChangePassword shows its form again when it pre-renders: hide the form after that
+                    AddHandler ChangePassword1.PreRender, Sub() ChangePassword1.ChangePasswordTemplateContainer.Visible = False
                     Try
-                        bolSuccess = clsUser.ChangePassword(ChangePassword1.CurrentPassword, ChangePassword1.NewPassword)
-                    Catch ex As ArgumentException
-                        ' the new password breaks the provider's rules
+                        SendingMail()
+                    Catch ex As SmtpException
+                        ' the password is changed all the same
                     End Try
-                    If bolSuccess Then
-                        ChangePassword1.SuccessTemplate.InstantiateIn(ChangePassword1)
-                        ' Mono's ChangePassword shows its form again when it pre-renders: hide the form after that
-                        AddHandler ChangePassword1.PreRender, Sub() ChangePassword1.ChangePasswordTemplateContainer.Visible = False
-                        Try
-                            SendingMail()
-                        Catch ex As SmtpException
-                            ' the password is changed all the same
-                        End Try
-                    Else
-                        Dim lblReturn As Label = ChangePassword1.ChangePasswordTemplateContainer.FindControl("FailureText")
-                        lblReturn.Visible = True
-                        lblReturn.CssClass = "errorText"
-                        lblReturn.Text = "Please recheck your information and try again."
-                    End If
-                End With
+                Else
+                    Dim lblReturn As Label = ChangePassword1.ChangePasswordTemplateContainer.FindControl("FailureText")
+                    lblReturn.Visible = True
+                    lblReturn.CssClass = "errorText"
+                    lblReturn.Text = "Please recheck your information and try again."
+                End If
         End Select
     End Sub
 
