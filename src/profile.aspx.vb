@@ -108,7 +108,7 @@ Partial Public Class CydeTec_User_Profile
         mm.To.Add(New MailAddress(Profile.UserName, Profile.FirstName & " " & Profile.LastName))
         strResults = Profile.UserName
         mm.Subject = "CydeTec Fulfillment Center - Password Information"
-        md.BodyFileName() = "~/CydeTec/Email/ResetPassword.htm"
+        md.BodyFileName = "~/CydeTec/Email/ResetPassword.htm"
         md.From = ConfigurationManager.AppSettings("ContactUsEmail").ToString
         md.IsBodyHtml = True
         clsListDictionary = New System.Collections.Specialized.ListDictionary
