@@ -97,7 +97,6 @@ Partial Public Class CydeTec_User_Profile
 
         Dim mm As New MailMessage
         Dim md As New MailDefinition
-        Dim strResults As String = String.Empty
         Dim view As AlternateView
         Dim ctrPay As New Control
         Dim clsListDictionary As System.Collections.Specialized.ListDictionary
@@ -106,14 +105,13 @@ Partial Public Class CydeTec_User_Profile
         mm.From = New MailAddress(ConfigurationManager.AppSettings("ContactUSEmail").ToString, "CydeTec Fulfillment Center")
 
         mm.To.Add(New MailAddress(Profile.UserName, Profile.FirstName & " " & Profile.LastName))
-        strResults = Profile.UserName
         mm.Subject = "CydeTec Fulfillment Center - Password Information"
         md.BodyFileName = "~/CydeTec/Email/ResetPassword.htm"
         md.From = ConfigurationManager.AppSettings("ContactUsEmail").ToString
         md.IsBodyHtml = True
         clsListDictionary = New System.Collections.Specialized.ListDictionary
         clsListDictionary.Add("<% UserName %>", Profile.UserName)
-        Dim st As MailMessage = md.CreateMailMessage(strResults, clsListDictionary, ctrPay)
+        Dim st As MailMessage = md.CreateMailMessage(Profile.UserName, clsListDictionary, ctrPay)
         view = AlternateView.CreateAlternateViewFromString(st.Body, Nothing, "text/html")
         mm.AlternateViews.Add(view)
         Try
