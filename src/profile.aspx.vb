@@ -98,7 +98,7 @@ Partial Public Class CydeTec_User_Profile
         Dim mm As New MailMessage
         Dim md As New MailDefinition
         Dim view As AlternateView
-        Dim ctrPay As New Control
+        Dim ctrOwner As New Control
         Dim clsListDictionary As System.Collections.Specialized.ListDictionary
 
         Dim client As New SmtpClient()
@@ -111,7 +111,7 @@ Partial Public Class CydeTec_User_Profile
         md.IsBodyHtml = True
         clsListDictionary = New System.Collections.Specialized.ListDictionary
         clsListDictionary.Add("<% UserName %>", Profile.UserName)
-        Dim st As MailMessage = md.CreateMailMessage(Profile.UserName, clsListDictionary, ctrPay)
+        Dim st As MailMessage = md.CreateMailMessage(Profile.UserName, clsListDictionary, ctrOwner)
         view = AlternateView.CreateAlternateViewFromString(st.Body, Nothing, "text/html")
         mm.AlternateViews.Add(view)
         Try
