@@ -47,7 +47,7 @@ Partial Public Class CydeTec_User_Profile
                 Dim lblReturn As Label = Panel2.FindControl("lblQuestionReturn")
                 If Membership.ValidateUser(User.Identity.Name, txtPass1.Text.Trim) Then
                     Try
-                        If Not clsUser.ChangePasswordQuestionAndAnswer(txtPass1.Text.Trim, ddlQuesion.SelectedValue.ToString, txtAnswer.Text.Trim) Then Throw New MembershipPasswordException()
+                        If Not clsUser.ChangePasswordQuestionAndAnswer(txtPass1.Text.Trim, ddlQuesion.SelectedValue, txtAnswer.Text.Trim) Then Throw New MembershipPasswordException()
                         lblReturn.CssClass = "normalText"
                         lblReturn.Visible = True
                         lblReturn.Text = "Update Successful!"
