@@ -102,7 +102,7 @@ Partial Public Class CydeTec_User_Profile
         Dim clsListDictionary As System.Collections.Specialized.ListDictionary
 
         Dim client As New SmtpClient()
-        mm.From = New MailAddress(ConfigurationManager.AppSettings("ContactUSEmail").ToString, "CydeTec Fulfillment Center")
+        mm.From = New MailAddress(ConfigurationManager.AppSettings("ContactUsEmail").ToString, "CydeTec Fulfillment Center")
 
         mm.To.Add(New MailAddress(Profile.UserName, Profile.FirstName & " " & Profile.LastName))
         mm.Subject = "CydeTec Fulfillment Center - Password Information"
